@@ -10,54 +10,10 @@ Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()>
 Public Class passwords_shared_checkout_aspx
     Inherits Global.passwords_shared_checkout
+    Implements Global.System.Web.SessionState.IRequiresSessionState
 
     Private Shared initialized As Boolean
     Private Shared fileDependencies As Object
-
-    '''<summary>
-    '''Head1 control.
-    '''</summary>
-    Protected WithEvents Head1 As Global.System.Web.UI.HtmlControls.HtmlHead
-
-    '''<summary>
-    '''litHead control.
-    '''</summary>
-    Protected WithEvents litHead As Global.System.Web.UI.WebControls.Literal
-
-    '''<summary>
-    '''form1 control.
-    '''</summary>
-    Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
-
-    '''<summary>
-    '''Image1 control.
-    '''</summary>
-    Protected WithEvents Image1 As Global.System.Web.UI.WebControls.Image
-
-    '''<summary>
-    '''Label1 control.
-    '''</summary>
-    Protected WithEvents Label1 As Global.System.Web.UI.WebControls.Label
-
-    '''<summary>
-    '''Reason control.
-    '''</summary>
-    Protected WithEvents Reason As Global.System.Web.UI.WebControls.TextBox
-
-    '''<summary>
-    '''ProvideAccessReasonDiv control.
-    '''</summary>
-    Protected WithEvents ProvideAccessReasonDiv As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    '''<summary>
-    '''YesButton control.
-    '''</summary>
-    Protected WithEvents YesButton As Global.System.Web.UI.WebControls.LinkButton
-
-    '''<summary>
-    '''NoButton control.
-    '''</summary>
-    Protected WithEvents NoButton As Global.System.Web.UI.WebControls.LinkButton
 
     <DebuggerNonUserCode()>
     Public Sub New()
