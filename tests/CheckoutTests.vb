@@ -30,7 +30,7 @@ Public Class CheckoutTests
     Private Function SignInAndOpen(ByVal PasswordID As Integer, ByVal ProvideAccessReason As String) As String
         Dim SignIn = Client.GetAsync(Site & "/stubs/signin.ashx?UserID=alice&PasswordID=" & PasswordID &
             "&PasswordListID=7&CheckInHour=2&CheckInMin=30&LinkID=9&ProvideAccessReason=" & ProvideAccessReason).Result
-        Assert.Equal(PagePath, SignIn.Headers.Location.OriginalString)
+        Assert.Contains("<iframe id=""popup"" src=""" & PagePath & """", SignIn.Content.ReadAsStringAsync().Result)
         Return Client.GetStringAsync(Site & PagePath).Result
     End Function
 
@@ -65,6 +65,16 @@ Public Class CheckoutTests
         Dim Page = SignInAndOpen(102, "True")
         Assert.Contains("<div id=""ProvideAccessReasonDiv"">", Page)
         Assert.Contains("WebForm_AutoFocus('Reason');", Page)
+    End Sub
+
+    <Fact>
+    Public Sub ThePageLoadsItsScriptsStylesheetAndImage()
+        Dim Resources = Regex.Matches(SignInAndOpen(107, "False"), "(?:src|href)=""([^""]+\.(?:js|css|png))""")
+        Assert.Equal(4, Resources.Count)
+        For Each Resource As Match In Resources
+            Dim Response = Client.GetAsync(New Uri(New Uri(Site & PagePath), Resource.Groups(1).Value)).Result
+            Assert.Equal(HttpStatusCode.OK, Response.StatusCode)
+        Next
     End Sub
 
     <Fact>
