@@ -16,9 +16,10 @@ if [ -n "$missing" ]; then
   DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing
 fi
 
+mkdir -p $RUN
 dotnet build App.slnx
 if [ ! -f src/App_JScript/jquery-3.4.1.min.js ]; then
-  mkdir -p $RUN src/App_JScript
+  mkdir -p src/App_JScript
   (cd $RUN && npm pack jquery@3.4.1 --silent)
   tar -xzf $RUN/jquery-3.4.1.tgz -O package/dist/jquery.min.js > src/App_JScript/jquery-3.4.1.min.js
 fi
@@ -26,7 +27,6 @@ fi
 service mariadb start
 mariadb < src/App_Data/schema.sql
 
-mkdir -p $RUN
 pkill -f "fastcgi-mono-server4.exe /applications=/:$ROOT/src/" && sleep 1 || true
 nohup fastcgi-mono-server4 /applications=/:$ROOT/src/ /socket=tcp:127.0.0.1:9000 > $RUN/fastcgi.log 2>&1 &
 cat > $RUN/nginx.conf <<CONF
