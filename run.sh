@@ -58,5 +58,5 @@ done
 if [ "${1:-}" = test ]; then
   dotnet test tests/Tests.vbproj
 else
-  echo "Site: http://127.0.0.1:8080/stubs/signin.ashx?UserID=alice&PasswordID=1&PasswordListID=1&CheckInHour=1&CheckInMin=30&LinkID=1&ProvideAccessReason=False"
+  echo "Site: http://127.0.0.1:8080/stubs/signin.ashx?UserID=alice&PasswordID=1&PasswordListID=1&CheckInHour=1&CheckInMin=30&LinkID=1&ProvideAccessReason=False&ShowPopupInsteadOfRedirecting=True"
 fi

@@ -79,7 +79,7 @@
                     return;
                 }
 
-                if (showPopupInsteadOfRedirecting = "True") {
+                if (showPopupInsteadOfRedirecting == "True") {
 
                     var manager = GetRadWindowManager();
                     wind = manager.open('/passwords/shared/editpassword.aspx', 'EditPassword', null);

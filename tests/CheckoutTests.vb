@@ -89,6 +89,8 @@ Public Class CheckoutTests
         NewRecord(103)
         Dim Answer = PressYes(SignInAndOpen(103, "False"))
         Assert.Contains("RecordCheckOut();", Answer)
+        ' The callback that RecordCheckOut runs opens the edit page in a popup only when the opener asks for one.
+        Assert.Contains("if (showPopupInsteadOfRedirecting == ""True"") {", Answer)
         Assert.Equal("alice", Query("SELECT CheckedOutBy FROM Passwords WHERE PasswordID = @PasswordID", 103))
         Dim Minutes = CLng(Query("SELECT TIMESTAMPDIFF(SECOND, NOW(), CheckInTime) FROM Passwords WHERE PasswordID = @PasswordID", 103)) / 60
         Assert.InRange(Minutes, 149, 150)

@@ -159,7 +159,7 @@ Public Class passwords_shared_checkout_aspx
             "                    return;" & vbCrLf &
             "                }" & vbCrLf &
             vbCrLf &
-            "                if (showPopupInsteadOfRedirecting = ""True"") {" & vbCrLf &
+            "                if (showPopupInsteadOfRedirecting == ""True"") {" & vbCrLf &
             vbCrLf &
             "                    var manager = GetRadWindowManager();" & vbCrLf &
             "                    wind = manager.open('/passwords/shared/editpassword.aspx', 'EditPassword', null);" & vbCrLf &

@@ -1,7 +1,8 @@
 ' Stand-in for the product's sign-in and for the password list that opens the check-out popup, which
 ' are not part of this project: signs in the user named in the query string, puts the record's values
 ' into the session under the names that the popup reads, and shows the popup inside a plain shell page
-' that plays the shell frames and shows what the popup hands them.
+' that plays the shell frames, hands the popup the record's PasswordID and whether the edit page opens
+' in a popup (ShowPopupInsteadOfRedirecting=True) or in its place, and shows what the popup hands them.
 Public Class SignIn
     Implements IHttpHandler, IRequiresSessionState
 
@@ -16,6 +17,7 @@ Public Class SignIn
         For Each Name As String In {"UserID", "PasswordID", "PasswordListID", "CheckInHour", "CheckInMin", "LinkID", "ProvideAccessReason"}
             Context.Session(Name) = Context.Request.QueryString(Name)
         Next
+        Dim ScriptValue = Function(Name As String) HttpUtility.HtmlAttributeEncode(HttpUtility.JavaScriptStringEncode(Context.Request.QueryString(Name)))
         Context.Response.ContentType = "text/html"
         Context.Response.Write("<!DOCTYPE html>
 <html>
@@ -35,7 +37,8 @@ Public Class SignIn
     frames['shell_frame'].refreshPasswordsGrid = function (arg) { show('refreshPasswordsGrid: ' + arg); };
 </script>
 <iframe id=""popup"" src=""/passwords/shared/checkout.aspx"" style=""width: 640px; height: 320px;""
-    onload=""this.contentWindow.selectedPasswordIDCheckedOut = '" & HttpUtility.HtmlAttributeEncode(HttpUtility.JavaScriptStringEncode(Context.Request.QueryString("PasswordID"))) & "';""></iframe>
+    onload=""this.contentWindow.selectedPasswordIDCheckedOut = '" & ScriptValue("PasswordID") & "';" &
+            " this.contentWindow.showPopupInsteadOfRedirecting = '" & ScriptValue("ShowPopupInsteadOfRedirecting") & "';""></iframe>
 </body>
 </html>")
     End Sub
