@@ -19,7 +19,6 @@ fi
 mkdir -p $RUN
 dotnet build App.slnx
 if [ ! -f src/App_JScript/jquery-3.4.1.min.js ]; then
-  mkdir -p src/App_JScript
   (cd $RUN && npm pack jquery@3.4.1 --silent)
   tar -xzf $RUN/jquery-3.4.1.tgz -O package/dist/jquery.min.js > src/App_JScript/jquery-3.4.1.min.js
 fi
