@@ -37,8 +37,7 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildDocumentStartLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html>" & vbCrLf & vbCrLf & "<html xmlns=""http://www.w3.org/1999/xhtml"">" & vbCrLf)
-        Return literal
+        Return New LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html>" & vbCrLf & vbCrLf & "<html xmlns=""http://www.w3.org/1999/xhtml"">" & vbCrLf)
     End Function
 
     <DebuggerNonUserCode()>
@@ -52,17 +51,15 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildScriptsLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf &
+        Return New LiteralControl(vbCrLf &
             "<script type=""text/javascript"" src=""/App_JScript/jquery-3.4.1.min.js""></script>" & vbCrLf &
             "<script type=""text/javascript"" src=""/App_JScript/cs_library-8692.min.js""></script>" & vbCrLf &
             "    ")
-        Return literal
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildTitle() As HtmlTitle
-        Dim title As New HtmlTitle()
-        Return title
+        Return New HtmlTitle()
     End Function
 
     <DebuggerNonUserCode()>
@@ -75,7 +72,7 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildStyleLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf &
+        Return New LiteralControl(vbCrLf &
             "<style type=""text/css"">" & vbCrLf &
             "    html,body,form " & vbCrLf &
             "    { " & vbCrLf &
@@ -135,7 +132,6 @@ Public Class passwords_shared_checkout_aspx
             "    }" & vbCrLf &
             "</style>" & vbCrLf &
             "    ")
-        Return literal
     End Function
 
     <DebuggerNonUserCode()>
@@ -215,14 +211,12 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildBodyStartLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf & "<body>" & vbCrLf & "    ")
-        Return literal
+        Return New LiteralControl(vbCrLf & "<body>" & vbCrLf & "    ")
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildFormStartLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf & "        ")
-        Return literal
+        Return New LiteralControl(vbCrLf & "        ")
     End Function
 
     <DebuggerNonUserCode()>
@@ -236,8 +230,7 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildManagerSpacerLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf & "        ")
-        Return literal
+        Return New LiteralControl(vbCrLf & "        ")
     End Function
 
     <DebuggerNonUserCode()>
@@ -252,20 +245,18 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildOuterContainerStartLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf &
+        Return New LiteralControl(vbCrLf &
             "        <div id=""outerPageContainer"" class=""outerPageContainer"" style=""overflow: auto !important;"">" & vbCrLf &
             "            ")
-        Return literal
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildTitleStartLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf &
+        Return New LiteralControl(vbCrLf &
             "                <div id=""innerPageContainer"" class=""innerPageContainer"">" & vbCrLf &
             "                    <div id=""paddingContainer"" class=""paddingContainer"">" & vbCrLf &
             "                        <div class=""title"">" & vbCrLf &
             "                            ")
-        Return literal
     End Function
 
     <DebuggerNonUserCode()>
@@ -281,7 +272,7 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildQuestionLiteral() As LiteralControl
-        Dim literal As New LiteralControl("&nbsp;Check Out Required</div>" & vbCrLf &
+        Return New LiteralControl("&nbsp;Check Out Required</div>" & vbCrLf &
             "                        <div class=""line"" style=""width: 100%;""></div>" & vbCrLf &
             "                        <!-- Beginning of Content Area -->" & vbCrLf &
             vbCrLf &
@@ -289,12 +280,11 @@ Public Class passwords_shared_checkout_aspx
             "                        Would you like to check out this record?" & vbCrLf &
             "         " & vbCrLf &
             "         ")
-        Return literal
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildReasonIntroLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf &
+        Return New LiteralControl(vbCrLf &
             "             <br />" & vbCrLf &
             "             <br />" & vbCrLf &
             "             This record also requires you to provide a reason as to why you need access.<br />" & vbCrLf &
@@ -304,7 +294,6 @@ Public Class passwords_shared_checkout_aspx
             "                 <tr>" & vbCrLf &
             "                     <td style=""width: 70px; vertical-align: top;"">" & vbCrLf &
             "                         ")
-        Return literal
     End Function
 
     <DebuggerNonUserCode()>
@@ -319,10 +308,9 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildRequiredFieldLiteral() As LiteralControl
-        Dim literal As New LiteralControl("<span class=""requiredField"">*</span></td>" & vbCrLf &
+        Return New LiteralControl("<span class=""requiredField"">*</span></td>" & vbCrLf &
             "                     <td style=""width: 480px;"">" & vbCrLf &
             "                         ")
-        Return literal
     End Function
 
     <DebuggerNonUserCode()>
@@ -340,11 +328,10 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildReasonEndLiteral() As LiteralControl
-        Dim literal As New LiteralControl("</td>" & vbCrLf &
+        Return New LiteralControl("</td>" & vbCrLf &
             "                 </tr>" & vbCrLf &
             "             </table>" & vbCrLf &
             "         ")
-        Return literal
     End Function
 
     <DebuggerNonUserCode()>
@@ -368,14 +355,13 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildFooterStartLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf &
+        Return New LiteralControl(vbCrLf &
             vbCrLf &
             "                        <!-- End of Content Area -->" & vbCrLf &
             "                    </div>" & vbCrLf &
             "                </div>" & vbCrLf &
             "                <div id=""popupFooter"" class=""popupFooter"">" & vbCrLf &
             "                    ")
-        Return literal
     End Function
 
     <DebuggerNonUserCode()>
@@ -391,8 +377,7 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildButtonSpacerLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf & "                    ")
-        Return literal
+        Return New LiteralControl(vbCrLf & "                    ")
     End Function
 
     <DebuggerNonUserCode()>
@@ -410,8 +395,7 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildFooterEndLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf & "                </div>" & vbCrLf & "            ")
-        Return literal
+        Return New LiteralControl(vbCrLf & "                </div>" & vbCrLf & "            ")
     End Function
 
     <DebuggerNonUserCode()>
@@ -447,8 +431,7 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildOuterContainerEndLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf & "        </div>" & vbCrLf & "    ")
-        Return literal
+        Return New LiteralControl(vbCrLf & "        </div>" & vbCrLf & "    ")
     End Function
 
     <DebuggerNonUserCode()>
@@ -476,8 +459,7 @@ Public Class passwords_shared_checkout_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildDocumentEndLiteral() As LiteralControl
-        Dim literal As New LiteralControl(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf & vbCrLf)
-        Return literal
+        Return New LiteralControl(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf & vbCrLf)
     End Function
 
     <DebuggerNonUserCode()>
