@@ -13,7 +13,7 @@ Public Class passwords_shared_checkout_aspx
     Implements Global.System.Web.SessionState.IRequiresSessionState
 
     Private Shared initialized As Boolean
-    Private Shared fileDependencies As Object
+    Private Shared wrappedFileDependencies As Object
 
     <DebuggerNonUserCode()>
     Public Sub New()
@@ -23,7 +23,7 @@ Public Class passwords_shared_checkout_aspx
             Dim dependencies(1) As String
             dependencies(0) = "~/passwords/shared/checkout.aspx"
             dependencies(1) = "~/passwords/shared/checkout.aspx.vb"
-            fileDependencies = GetWrappedFileDependencies(dependencies)
+            wrappedFileDependencies = GetWrappedFileDependencies(dependencies)
             initialized = True
         End If
         Server.ScriptTimeout = 30000000
@@ -483,7 +483,7 @@ Public Class passwords_shared_checkout_aspx
     Protected Overrides Sub FrameworkInitialize()
         MyBase.FrameworkInitialize()
         BuildControlTree(Me)
-        AddWrappedFileDependencies(fileDependencies)
+        AddWrappedFileDependencies(wrappedFileDependencies)
         Request.ValidateInput()
     End Sub
 
